@@ -1,0 +1,49 @@
+Partial Class frmHaupt
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OeffnenMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BearbeitenMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NeuErstellenMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoeschenMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dgvTabelle As System.Windows.Forms.DataGridView
+    Friend WithEvents FolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents butUebertragen As System.Windows.Forms.Button
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SpracheMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnglishMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GermanMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InfoMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChineseSimplifiedMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChineseTraditionalMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CzechMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DutschMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrenchMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HungarianMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ItalianMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents JapaneseMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KoreanMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PolishMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PortugueseMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RussianMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpanishMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SwedishMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TurkishMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DateiMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BeendenMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpeichernMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AusfuehrenMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimerSetStartSettings As Timer
+    Friend WithEvents SpeichernUnterMenu As ToolStripMenuItem
+    Friend WithEvents butOeffnen As Button
+    Friend WithEvents butLoeschen As Button
+    Friend WithEvents butNeuErstellen As Button
+    Friend WithEvents butSpeichernUnter As Button
+    Friend WithEvents butBearbeiten As Button
+    Friend WithEvents butSpeichern As Button
+    Friend WithEvents Status As StatusStrip
+    Friend WithEvents lblStatus As ToolStripStatusLabel
+    Friend WithEvents ProgressBar As ToolStripProgressBar
+    Friend WithEvents TimerThreadStarten As Timer
+    Friend WithEvents Ueber As DataGridViewTextBoxColumn
+End Class
