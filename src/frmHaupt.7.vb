@@ -1,6 +1,11 @@
 Partial Public Class frmHaupt
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' The parameterless method that ToleranzenErsetzen hands to Me.Invoke from its thread.
+    ''' </summary>
+    Delegate Sub VoidCallback()
+
     Structure CellParameter_
 
         Dim Value As String

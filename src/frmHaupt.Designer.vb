@@ -369,14 +369,12 @@ Partial Class frmHaupt
         Me.Ueber.DefaultCellStyle = DataGridViewCellStyle6
         resources.ApplyResources(Me.Ueber, "Ueber")
         Me.Ueber.Name = "Ueber"
-        Me.Ueber.ReadOnly = True
         Me.Ueber.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'Bis
         '
         resources.ApplyResources(Me.Bis, "Bis")
         Me.Bis.Name = "Bis"
-        Me.Bis.ReadOnly = True
         Me.Bis.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'Otol
@@ -386,7 +384,6 @@ Partial Class frmHaupt
         Me.Otol.DefaultCellStyle = DataGridViewCellStyle7
         resources.ApplyResources(Me.Otol, "Otol")
         Me.Otol.Name = "Otol"
-        Me.Otol.ReadOnly = True
         Me.Otol.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'Utol
@@ -396,7 +393,6 @@ Partial Class frmHaupt
         Me.Utol.DefaultCellStyle = DataGridViewCellStyle8
         resources.ApplyResources(Me.Utol, "Utol")
         Me.Utol.Name = "Utol"
-        Me.Utol.ReadOnly = True
         Me.Utol.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         '
         'OpenFileDialog
