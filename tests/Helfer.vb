@@ -77,13 +77,13 @@ Module Helfer
 
     ''' <summary>
     ''' Opens a copy of the sample part program in the stand-in, with the minus-sign setting given,
-    ''' and attaches the program to it as its start does.
+    ''' and attaches the program to it as its start does (no measuring program runs as a process here).
     ''' </summary>
     Public Function TeileprogrammOeffnen(Optional ByVal MinusTolerancesShowNegative As Integer = 0) As String
         Dim Datei As String = NeuerOrdner() & "Sample.prg"
         File.WriteAllText(Datei, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sample.prg")).Replace("MinusTolerancesShowNegative = 0", "MinusTolerancesShowNegative = " & MinusTolerancesShowNegative))
         PCDLRN.Program.OpenPartProgram(Datei)
-        PCD.App = RunningPCDMIS()
+        PCD.App = GetObject("", "PCDLRN.Application")
         PCD.Part = PCD.App.ActivePartProgram
         Return Datei
     End Function
