@@ -140,9 +140,9 @@ Public Class Command
     ''' The field's text, "" where the command has no such field.
     ''' </summary>
     Public Function GetText(ByVal Field As ENUM_FIELD_TYPES, ByVal Index As Integer) As String
-        Dim Text As String = ""
-        Fields.TryGetValue(Key(Field, Index), Text)
-        Return Text
+        Dim Text As String = Nothing
+        If Fields.TryGetValue(Key(Field, Index), Text) Then Return Text
+        Return ""
     End Function
 
     Public Function GetRealValue(ByVal Field As ENUM_FIELD_TYPES, ByVal Index As Integer) As Double
