@@ -19,7 +19,7 @@ Public Class PartProgram
         Me.FileName = FileName
         Dim Current As Command = Nothing
         For Each Line As String In File.ReadAllLines(FileName)
-            Dim Words() As String = Line.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+            Dim Words() As String = Command.Words(Line)
             If Words.Length = 0 OrElse Words(0).StartsWith("#") Then Continue For
             If Words(0) = "COMMAND" Then
                 Current = New Command(Me, Words)
@@ -42,7 +42,7 @@ Public Class PartProgram
         Dim InBlock As Boolean = False
         Dim Last As Integer = -1
         For i As Integer = 0 To Lines.Count - 1
-            Dim Words() As String = Lines(i).Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+            Dim Words() As String = Command.Words(Lines(i))
             If Words.Length = 0 OrElse Words(0).StartsWith("#") Then Continue For
             If Words(0) = "COMMAND" Then
                 If InBlock Then Exit For
@@ -116,10 +116,17 @@ Public Class Command
     End Sub
 
     ''' <summary>
+    ''' The words of a line of the file, split at blanks and tabs.
+    ''' </summary>
+    Friend Shared Function Words(ByVal Line As String) As String()
+        Return Line.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    ''' <summary>
     ''' "NOMINAL 0 = 25" gives the key "NOMINAL 0".
     ''' </summary>
     Friend Shared Function FieldKey(ByVal FieldLine As String) As String
-        Return String.Join(" ", FieldLine.Split("="c)(0).Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries))
+        Return String.Join(" ", Words(FieldLine.Split("="c)(0)))
     End Function
 
     Friend Sub SetField(ByVal FieldLine As String)
