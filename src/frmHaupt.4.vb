@@ -237,10 +237,10 @@ Partial Public Class frmHaupt
                     .Rows.Clear()
                     For i As Integer = 0 To Tabellenwerte.Count - 1
                         .Rows.Add()
-                        .Rows(i).Cells("Ueber").Value = Tabellenwerte(i).Ueber
-                        .Rows(i).Cells("Bis").Value = Tabellenwerte(i).Bis
-                        .Rows(i).Cells("Plus").Value = Tabellenwerte(i).Plus
-                        .Rows(i).Cells("Minus").Value = Tabellenwerte(i).Minus
+                        .Rows(i).Cells("Ueber").Value = CStr(Tabellenwerte(i).Ueber)
+                        .Rows(i).Cells("Bis").Value = CStr(Tabellenwerte(i).Bis)
+                        .Rows(i).Cells("Plus").Value = CStr(Tabellenwerte(i).Plus)
+                        .Rows(i).Cells("Minus").Value = CStr(Tabellenwerte(i).Minus)
                     Next
 
                     .ReadOnly = True

@@ -497,10 +497,10 @@ Partial Public Class frmHaupt
                                 .Rows.Add()
                             End If
                             ' The saved values go into the row at Count - 2.
-                            .Rows(.Rows.Count - 2).Cells("Ueber").Value = Toleranzen(Values).Ueber
-                            .Rows(.Rows.Count - 2).Cells("Bis").Value = Toleranzen(Values).Bis
-                            .Rows(.Rows.Count - 2).Cells("Plus").Value = Toleranzen(Values).Plus
-                            .Rows(.Rows.Count - 2).Cells("Minus").Value = Toleranzen(Values).Minus
+                            .Rows(.Rows.Count - 2).Cells("Ueber").Value = CStr(Toleranzen(Values).Ueber)
+                            .Rows(.Rows.Count - 2).Cells("Bis").Value = CStr(Toleranzen(Values).Bis)
+                            .Rows(.Rows.Count - 2).Cells("Plus").Value = CStr(Toleranzen(Values).Plus)
+                            .Rows(.Rows.Count - 2).Cells("Minus").Value = CStr(Toleranzen(Values).Minus)
                          Next
 
                 End Select

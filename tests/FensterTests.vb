@@ -42,18 +42,23 @@ Public Class FensterTests
 
     <Fact>
     Public Sub CellCheckRestoresTextThatIsNoNumberAndTurnsCommaIntoDot()
-        Aufruf(Haupt, "TabelleNeuErstellen")
-        Haupt.dgvTabelle.Rows.Add("0", "10", "0.2", "-0.2")
+        SpracheLaden()
+        Aufruf(Haupt, "TabelleLaden", Tabellendatei(NeuerOrdner(), "0/10|0.2/-0.2"))
+        Aufruf(Haupt, "TabelleBearbeiten")
 
         Assert.Equal("0.2", Bearbeiten(0, 2, "abc"))
         Assert.Equal("1.5", Bearbeiten(0, 2, "1,5"))
     End Sub
 
+    ''' <summary>
+    ''' Types the text into the cell through the grid's own editor and leaves the cell.
+    ''' </summary>
     Private Function Bearbeiten(ByVal Zeile As Integer, ByVal Spalte As Integer, ByVal Text As String) As String
         With Haupt.dgvTabelle
-            Aufruf(Haupt, "dgvTabelle_CellBeginEdit", Haupt.dgvTabelle, New DataGridViewCellCancelEventArgs(Spalte, Zeile))
-            .Rows(Zeile).Cells(Spalte).Value = Text
-            Aufruf(Haupt, "dgvTabelle_CellEndEdit", Haupt.dgvTabelle, New DataGridViewCellEventArgs(Spalte, Zeile))
+            .CurrentCell = .Rows(Zeile).Cells(Spalte)
+            .BeginEdit(True)
+            .EditingControl.Text = Text
+            Assert.True(.EndEdit())
             Return CStr(.Rows(Zeile).Cells(Spalte).Value)
         End With
     End Function
