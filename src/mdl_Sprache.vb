@@ -46,6 +46,7 @@ Module mdl_Sprache
                 .Bis.HeaderText = LanguageStrings_Menu(18)
                 .Otol.HeaderText = LanguageStrings_Menu(19)
                 .Utol.HeaderText = LanguageStrings_Menu(20)
+                .dgvTabelle.Invalidate()
             End With
 
         Catch ex As Exception
