@@ -1,7 +1,6 @@
 ' Helpers of the tests: the program's main window (its default instance, as the program uses it),
 ' calls of its private members, folders of their own, a table in the grid, the stand-in's sample
 ' part program, and an answer to the next file dialog.
-Imports System.Linq
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
