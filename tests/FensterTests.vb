@@ -42,7 +42,6 @@ Public Class FensterTests
 
     <Fact>
     Public Sub CellCheckRestoresTextThatIsNoNumberAndTurnsCommaIntoDot()
-        SpracheLaden()
         Aufruf(Haupt, "TabelleLaden", Tabellendatei(NeuerOrdner(), "0/10|0.2/-0.2"))
         Aufruf(Haupt, "TabelleBearbeiten")
 
