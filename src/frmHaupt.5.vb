@@ -51,7 +51,7 @@ Partial Public Class frmHaupt
                         End If
 
                     ElseIf (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "")) = Value_ OrElse (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "__")) = Value_ Then
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") Or CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__") Then
+                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__") Then
                             ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2)
                         Else
                             ReturnValue.AxisLetter = "M"
@@ -67,7 +67,7 @@ Partial Public Class frmHaupt
                         End If
 
                     ElseIf (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "")) = Value_ OrElse (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "__")) = Value_ Then
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") Or (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__")) Then
+                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") And (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__")) Then
                             ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2)
                         Else
                             ReturnValue.AxisLetter = "M"

@@ -27,6 +27,10 @@ Public Class TransferTests
         ' Kept: toleranced commands, and the size with tolerance code H7.
         Assert.Equal({"0.05", "0.1", "0.2", "0.1"}, {Feldtext("SIZE2", UPPER_TOLERANCE), Feldtext("LOC1_Y", F_PLUS_TOL), Feldtext("DIST2", F_PLUS_TOL), Feldtext("FCF1", F_PLUS_TOL, 2)})
         Assert.Equal("0", Feldtext("SIZE3", UPPER_TOLERANCE))
+        ' A location or curve size without lower modifiers takes the letter M.
+        For Each Art As Engine.PCDMIS.ENUM_SIZE_TYPE In {Engine.PCDMIS.ENUM_SIZE_TYPE.SIZE_TYPE_LOCATION, Engine.PCDMIS.ENUM_SIZE_TYPE.SIZE_TYPE_DEFINED}
+            Assert.Equal("M", Aufruf(Haupt, "GetDataFrom_ISO_SIZE_COMMAND", PCD.Part.Commands.Item("SIZE1"), CInt(Art), -1).AxisLetter)
+        Next
     End Sub
 
     <Fact>
