@@ -151,9 +151,8 @@ Module iniDatei
                     .TabellenPfad = IniRead("Settings", "TabellenPfad", "C:\Users\Public\Documents\Hexagon\PC-DMIS\Toleranz Tabellen\Tabellen\")
 
                     If Not Directory.Exists(AppSetting.TabellenPfad) Then
-                        ' APPPath only takes effect when the key is missing. A stored value is
-                        ' returned unchanged.
-                        .TabellenPfad = IniRead("Settings", "TabellenPfad", .APPPath)
+                        ' The folder read does not exist, so the program's folder is used.
+                        .TabellenPfad = .APPPath
                     End If
                 End If
                 .ZuletztGeladeneTabelleBeimStartLaden = CBool(IniRead("Settings", "ZuletztGeladeneTabelleBeimStartLaden", CBool(True)))

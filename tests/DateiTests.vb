@@ -39,6 +39,12 @@ Public Class DateiTests
             Assert.True(.BestehendeToleranzenBeibechalten)
             Assert.Equal({0, 0, 430, 546}, { .Window.Left, .Window.Top, .Window.Height, .Window.Width})
         End With
+
+        ' A stored table folder that no longer exists gives the program's folder.
+        AppSetting.TabellenPfad = AppSetting.FolderAlleUserEinstellungen & "weg/"
+        IniSchreiben()
+        IniLesen()
+        Assert.Equal("/nowhere/", AppSetting.TabellenPfad)
     End Sub
 
     <Fact>
