@@ -305,7 +305,7 @@ Partial Public Class frmHaupt
                                 ' Nun eventuelle Datumstoleranzen bearbeiten
                                 ' Beim Lesen der der Werte sind alle im CMD gespeicherten 'erste Werte' zu berücksichtigen --> Werte 4,5 und 6 !!
                                 Dim start As Integer = FCFParameters.AnzahlDerAusgegebenenAchsen.Zusammen + FCFParameters.AnzahlDerAusgegebenenElemente + 1 ' 4
-                                Dim ende As Integer = FCFParameters.AnzahlDerAusgegebenenAchsen.Zusammen + 2 * FCFParameters.AnzahlDerAusgegebenenElemente + 1 ' 6
+                                Dim ende As Integer = FCFParameters.AnzahlDerAusgegebenenAchsen.Zusammen + 2 * FCFParameters.AnzahlDerAusgegebenenElemente ' 6
                                 For g As Integer = start To ende Step 1
                                     AktuellerDimensionsWert = Nothing
                                     AktuellerDimensionsWert.Nominal = PCD.Cmd.GetRealValue(ENUM_FIELD_TYPES.AXIS_NOMINAL, g)
