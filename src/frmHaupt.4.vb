@@ -80,13 +80,13 @@ Partial Public Class frmHaupt
                 Dim ReadLine As String = Nothing
 
                 FileOpen(FileNum, Tabelle, OpenMode.Input)
-                ReadLine = LineInput(FileNum)
+                If Not EOF(FileNum) Then ReadLine = LineInput(FileNum)
                 FileClose(FileNum)
 
                 Select Case True
                     ' Only the first line decides the format, and a double quote wins over
                     ' "[Values]". A file that does not exist falls through to -2, and an empty
-                    ' file gives -2 through the exception.
+                    ' file gives -1.
                     Case Split(ReadLine, Chr(34)).Length > 1
                         Return 0
                     Case ReadLine = "[Values]", Split(ReadLine, "[Values]").Length > 1
