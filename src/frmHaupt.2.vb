@@ -260,6 +260,8 @@ Partial Public Class frmHaupt
                     ' On Cancel the sub exits before the menu buttons are activated, so their
                     ' state does not change.
                     If Dr = DialogResult.OK Then TabelleSpeichern(.FileName) Else Exit Sub
+                    lblTabellenName.Text = .FileName
+                    AppSetting.LetzteGeladeneTabelle = lblTabellenName.Text
                     ActivateTabelleFunctionsButtons("SpeichernMenu")
                 End With
             Else
@@ -314,6 +316,8 @@ Partial Public Class frmHaupt
                     .Filter = "Tabelle files (*.tabelle)|*.tabelle"
                     Dim Dr As DialogResult = .ShowDialog()
                     If Dr = DialogResult.OK Then TabelleSpeichern(.FileName) Else Exit Sub
+                    lblTabellenName.Text = .FileName
+                    AppSetting.LetzteGeladeneTabelle = lblTabellenName.Text
                 End With
             Else
                 TabelleSpeichern(lblTabellenName.Text)
