@@ -87,7 +87,7 @@ Partial Public Class frmHaupt
                     ' Only the first line decides the format, and a double quote wins over
                     ' "[Values]". A file that does not exist falls through to -2, and an empty
                     ' file gives -1.
-                    Case Split(ReadLine, Chr(34)).Length > 1
+                    Case Split(ReadLine, ControlChars.Quote).Length > 1
                         Return 0
                     Case ReadLine = "[Values]", Split(ReadLine, "[Values]").Length > 1
                         Return 1
@@ -168,18 +168,18 @@ Partial Public Class frmHaupt
                     Do
                         ' Takes the text between the first pair of double quotes. A line without a
                         ' quote throws, and the outer handler only logs it, so nothing is shown.
-                        ReadLine = Split(Lines(i), Chr(34))(1)
+                        ReadLine = Split(Lines(i), ControlChars.Quote)(1)
 
                         Select Case i
                             Case 0
                                 TV.Ueber = CheckedValue(0)
                             Case Else
-                                TV.Ueber = CheckedValue(Split(Lines(i - 1), Chr(34))(1))
+                                TV.Ueber = CheckedValue(Split(Lines(i - 1), ControlChars.Quote)(1))
                         End Select
 
-                        TV.Bis = CheckedValue(Split(Lines(i + Limit - 1), Chr(34))(1))
-                        TV.Plus = CheckedValue(Split(Lines(i + Limit * 2 - 1), Chr(34))(1))
-                        TV.Minus = CheckedValue(Split(Lines(i + Limit * 3 - 1), Chr(34))(1))
+                        TV.Bis = CheckedValue(Split(Lines(i + Limit - 1), ControlChars.Quote)(1))
+                        TV.Plus = CheckedValue(Split(Lines(i + Limit * 2 - 1), ControlChars.Quote)(1))
+                        TV.Minus = CheckedValue(Split(Lines(i + Limit * 3 - 1), ControlChars.Quote)(1))
 
                         ls_TVs.Add(TV)
 
@@ -328,31 +328,31 @@ Partial Public Class frmHaupt
                     ' Columns are tab separated: column 0 is the exclusive lower size and column 1
                     ' the inclusive upper size. A non-numeric column 0 marks a row covering every
                     ' size above 0 up to column 1.
-                    Select Case IsNumeric(Split(ReadLine, Chr(9))(0))
+                    Select Case IsNumeric(Split(ReadLine, vbTab)(0))
                         Case False
                             If Nominal > 0 Then
-                                If Nominal <= CDbl(Split(ReadLine, Chr(9))(1)) Then
+                                If Nominal <= CDbl(Split(ReadLine, vbTab)(1)) Then
 
                                     Try
                                         ' Grade n uses columns 2n and 2n+1, so Index 7 uses
                                         ' columns 14 and 15. A missing or non-numeric column gives
                                         ' 0, and values are divided by 1000, so 25 becomes 0.025.
-                                        Select Case IsNumeric(Split(ReadLine, Chr(9))(2 * LTol.Index + 1))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index + 1))
                                             Case False
                                                 Ub = 0
                                             Case True
-                                                Ub = CDbl(Split(ReadLine, Chr(9))(2 * LTol.Index + 1)) / 1000
+                                                Ub = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index + 1)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Ub = 0
                                     End Try
 
                                     Try
-                                        Select Case IsNumeric(Split(ReadLine, Chr(9))(2 * LTol.Index))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index))
                                             Case False
                                                 Lb = 0
                                             Case True
-                                                Lb = CDbl(Split(ReadLine, Chr(9))(2 * LTol.Index)) / 1000
+                                                Lb = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Lb = 0
@@ -378,26 +378,26 @@ Partial Public Class frmHaupt
                                 End If
                             End If
                         Case True
-                            If Nominal > CDbl(Split(ReadLine, Chr(9))(0)) Then
-                                If Nominal <= CDbl(Split(ReadLine, Chr(9))(1)) Then
+                            If Nominal > CDbl(Split(ReadLine, vbTab)(0)) Then
+                                If Nominal <= CDbl(Split(ReadLine, vbTab)(1)) Then
 
                                     Try
-                                        Select Case IsNumeric(Split(ReadLine, Chr(9))(2 * LTol.Index + 1))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index + 1))
                                             Case False
                                                 Ub = 0
                                             Case True
-                                                Ub = CDbl(Split(ReadLine, Chr(9))(2 * LTol.Index + 1)) / 1000
+                                                Ub = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index + 1)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Ub = 0
                                     End Try
 
                                     Try
-                                        Select Case IsNumeric(Split(ReadLine, Chr(9))(2 * LTol.Index))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index))
                                             Case False
                                                 Lb = 0
                                             Case True
-                                                Lb = CDbl(Split(ReadLine, Chr(9))(2 * LTol.Index)) / 1000
+                                                Lb = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Lb = 0

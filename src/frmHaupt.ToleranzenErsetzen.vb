@@ -1,4 +1,5 @@
 Imports PCDLRN
+Imports Engine.PCDMIS
 
 Partial Public Class frmHaupt
     Inherits System.Windows.Forms.Form
@@ -70,7 +71,7 @@ Partial Public Class frmHaupt
                         Select Case PCD.Cmd.Type
                             ' This is the only constructed-feature type handled here. All other
                             ' constructed features pass through this block unchanged.
-                            Case 2117 ' Punktmenge "Geometrieelement für Inspektion in Extern"
+                            Case OBTYPE.INSPECTION_POINT_SET ' Punktmenge "Geometrieelement für Inspektion in Extern"
                                 AktuellerDimensionsWert.Nominal = PCD.Cmd.GetRealValue(ENUM_FIELD_TYPES.NOMINAL, 0)
                                 AktuellerDimensionsWert.Plus = PCD.Cmd.GetRealValue(ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
                                 ' The minus tolerance is negated on reading, but the value is only
@@ -120,8 +121,8 @@ Partial Public Class frmHaupt
                                     Case MODE_POINT, MODE_LINEAR ' Punktbemaßung, Linearbemaßung
                                         ' Reads the size data from the command using the fields
                                         ' passed as arguments.
-                                        ISOSizeCmdTemp = GetDataFrom_ISO_SIZE_COMMAND(PCD.Cmd, 1049, -1)
-                                        ISOSizeCmdTemp = GetDataFrom_ISO_SIZE_COMMAND(PCD.Cmd, 1050, -1)
+                                        ISOSizeCmdTemp = GetDataFrom_ISO_SIZE_COMMAND(PCD.Cmd, ENUM_SIZE_TYPE.SIZE_TYPE_SIZE, -1)
+                                        ISOSizeCmdTemp = GetDataFrom_ISO_SIZE_COMMAND(PCD.Cmd, ENUM_SIZE_TYPE.SIZE_TYPE_LOCATION, -1)
                                         AktuellerDimensionsWert.Nominal = ISOSizeCmdTemp.Nominal
                                         AktuellerDimensionsWert.Plus = ISOSizeCmdTemp.Plus
                                         AktuellerDimensionsWert.Minus = ISOSizeCmdTemp.Minus
@@ -139,7 +140,7 @@ Partial Public Class frmHaupt
                                             End Select
                                         End If
                                     Case MODE_ANGULAR ' Winkelbemaßung
-                                        ISOSizeCmdTemp = GetDataFrom_ISO_SIZE_COMMAND(PCD.Cmd, 340, -1)
+                                        ISOSizeCmdTemp = GetDataFrom_ISO_SIZE_COMMAND(PCD.Cmd, ENUM_SIZE_TYPE.SIZE_TYPE_DEFINED, -1)
                                         AktuellerDimensionsWert.Nominal = ISOSizeCmdTemp.Nominal
                                         AktuellerDimensionsWert.Plus = ISOSizeCmdTemp.Plus
                                         AktuellerDimensionsWert.Minus = ISOSizeCmdTemp.Minus
@@ -160,8 +161,8 @@ Partial Public Class frmHaupt
                                 End Select
                             Case OBTYPE.ASME_SIZE_COMMAND ' ASME Längenbemaßung
                                 Dim ASMESizeCmdTemp As New TolValues
-                                ASMESizeCmdTemp = GetDataFrom_ASME_SIZE_COMMAND(PCD.Cmd, 1049, -1)
-                                ASMESizeCmdTemp = GetDataFrom_ASME_SIZE_COMMAND(PCD.Cmd, 1050, -1)
+                                ASMESizeCmdTemp = GetDataFrom_ASME_SIZE_COMMAND(PCD.Cmd, ENUM_SIZE_TYPE.SIZE_TYPE_SIZE, -1)
+                                ASMESizeCmdTemp = GetDataFrom_ASME_SIZE_COMMAND(PCD.Cmd, ENUM_SIZE_TYPE.SIZE_TYPE_LOCATION, -1)
                                 AktuellerDimensionsWert.Nominal = ASMESizeCmdTemp.Nominal
                                 AktuellerDimensionsWert.Plus = ASMESizeCmdTemp.Plus
                                 AktuellerDimensionsWert.Minus = ASMESizeCmdTemp.Minus

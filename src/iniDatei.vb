@@ -48,7 +48,7 @@ Module iniDatei
     End Function
     ''' <summary>
     ''' ANSI = False writes through Engine with code page 65001 (UTF-8). Only True uses the Win32
-    ''' call. Every call from IniSchreiben passes CBool(0), which is False.
+    ''' call. Every call from IniSchreiben passes False.
     ''' </summary>
     Public Sub IniWrite(ByRef Section As String, ByRef Key As String, ByRef Value As String, ByVal ANSI As Boolean, Optional ByRef IniFile As String = "")
         Dim _ANSI = True
@@ -179,18 +179,18 @@ Module iniDatei
 
                 ' Booleans and numbers are stored as their string form, for example "True", so
                 ' IniLesen can convert them back.
-                IniWrite("Settings", "Languege", .Languege, CBool(0), "")
-                IniWrite("Settings", "Anwendung nach übertragen schließen", .AnwendungNachUebertragenSchließen, CBool(0), "")
-                IniWrite("Settings", "TabellenPfad", .TabellenPfad, CBool(0), "")
-                IniWrite("Settings", "ZuletztGeladeneTabelleBeimStartLaden", .ZuletztGeladeneTabelleBeimStartLaden, CBool(0), "")
-                IniWrite("Settings", "LetzteGeladeneTabelle", .LetzteGeladeneTabelle, CBool(0), "")
-                IniWrite("Settings", "ImmerImVordergrund", .ImmerImVordergrund, CBool(0), "")
-                IniWrite("Settings", "BestehendeToleranzenBeibechalten", .BestehendeToleranzenBeibechalten, CBool(0), "")
+                IniWrite("Settings", "Languege", .Languege, False, "")
+                IniWrite("Settings", "Anwendung nach übertragen schließen", .AnwendungNachUebertragenSchließen, False, "")
+                IniWrite("Settings", "TabellenPfad", .TabellenPfad, False, "")
+                IniWrite("Settings", "ZuletztGeladeneTabelleBeimStartLaden", .ZuletztGeladeneTabelleBeimStartLaden, False, "")
+                IniWrite("Settings", "LetzteGeladeneTabelle", .LetzteGeladeneTabelle, False, "")
+                IniWrite("Settings", "ImmerImVordergrund", .ImmerImVordergrund, False, "")
+                IniWrite("Settings", "BestehendeToleranzenBeibechalten", .BestehendeToleranzenBeibechalten, False, "")
                 ' Window geometry comes from the live main form, not from AppSetting.Window.
-                IniWrite("Settings", "Window.Left", My.Forms.frmHaupt.Left, CBool(0), "")
-                IniWrite("Settings", "Window.Top", My.Forms.frmHaupt.Top, CBool(0), "")
-                IniWrite("Settings", "Window.Height", My.Forms.frmHaupt.Height, CBool(0), "")
-                IniWrite("Settings", "Window.Width", My.Forms.frmHaupt.Width, CBool(0), "")
+                IniWrite("Settings", "Window.Left", My.Forms.frmHaupt.Left, False, "")
+                IniWrite("Settings", "Window.Top", My.Forms.frmHaupt.Top, False, "")
+                IniWrite("Settings", "Window.Height", My.Forms.frmHaupt.Height, False, "")
+                IniWrite("Settings", "Window.Width", My.Forms.frmHaupt.Width, False, "")
             End With
 
         Catch ex As Exception

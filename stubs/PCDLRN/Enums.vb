@@ -1,6 +1,7 @@
 ' Stand-in for the enumerations of the measuring program's automation library PCDLRN (a host
 ' program, not rebuilt): the command types and field types that Toleranztabelle names. Only the
-' number 2117 is fixed by its caller; the other numbers are the stand-in's own.
+' number 2117 of INSPECTION_POINT_SET is fixed by the program; the other numbers are the
+' stand-in's own.
 Public Enum OBTYPE
     DATDEF_COMMAND = 1
     ISO_SIZE_COMMAND = 2
