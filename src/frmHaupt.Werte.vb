@@ -14,7 +14,6 @@ Partial Public Class frmHaupt
 
     Private Function GetDataFrom_ISO_SIZE_COMMAND(ByRef Cmmd As PCDLRN.Command, ByVal SizeType As Integer, Optional ByVal CommandIndex As Integer = -1) As TolValues
 
-        Dim Value_ As Boolean = True
         Dim ValueAsString As String
         Dim ReturnValue As New TolValues
 
@@ -26,15 +25,15 @@ Partial Public Class frmHaupt
                 Case ENUM_SIZE_TYPE.SIZE_TYPE_SIZE 'LÄNGE
                     ' A modifier of "" or "__" counts as unset. When both modifiers are set, they
                     ' are joined with a space, so "X" and "Y" give "X Y".
-                    If (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 1) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 1) <> "__")) = Value_ Then
+                    If Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 1) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 1) <> "__" Then
                         ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 1)
 
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "__") Then
+                        If Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "__" Then
                             ReturnValue.AxisLetter += " " + Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2)
                         End If
 
-                    ElseIf (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) = "") Or CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) = "__")) = Value_ Then
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "__") Then
+                    ElseIf Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) = "" Or Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) = "__" Then
+                        If Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2) <> "__" Then
                             ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_MODIFIER, 2)
                         Else
                             ReturnValue.AxisLetter = "M"
@@ -43,15 +42,15 @@ Partial Public Class frmHaupt
 
                 Case ENUM_SIZE_TYPE.SIZE_TYPE_LOCATION
 
-                    If (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "__")) = Value_ Then
+                    If Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "__" Then
                         ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1)
 
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__") Then
+                        If Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__" Then
                             ReturnValue.AxisLetter += " " + Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2)
                         End If
 
-                    ElseIf (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "")) = Value_ OrElse (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "__")) = Value_ Then
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__") Then
+                    ElseIf Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "" OrElse Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "__" Then
+                        If Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__" Then
                             ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2)
                         Else
                             ReturnValue.AxisLetter = "M"
@@ -59,15 +58,15 @@ Partial Public Class frmHaupt
                     End If
 
                 Case ENUM_SIZE_TYPE.SIZE_TYPE_DEFINED ' Curve
-                    If (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "__")) = Value_ Then
+                    If Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1) <> "__" Then
                         ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 1)
 
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") And CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__") Then
+                        If Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__" Then
                             ReturnValue.AxisLetter += " " + Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2)
                         End If
 
-                    ElseIf (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "")) = Value_ OrElse (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "__")) = Value_ Then
-                        If CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "") And (CBool(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__")) Then
+                    ElseIf Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "" OrElse Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) = "__" Then
+                        If Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "" And Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2) <> "__" Then
                             ReturnValue.AxisLetter = Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_MODIFIER, 2)
                         Else
                             ReturnValue.AxisLetter = "M"
@@ -88,7 +87,7 @@ Partial Public Class frmHaupt
 
                     Case 1, 2
                         ' A non-numeric tolerance field counts as 0 rather than raising an error.
-                        If CBool(IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0))) = Value_ Then
+                        If IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)) Then
                             PCD.App = GetObject("", "PCDLRN.Application")
                             ' A setting of -1 means the field already carries its sign, so the
                             ' value is taken as is. A setting of 0 means the field is shown
@@ -104,7 +103,7 @@ Partial Public Class frmHaupt
                             ReturnValue.Minus = 0
                         End If
 
-                        If CBool(IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0))) = Value_ Then
+                        If IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)) Then
                             ReturnValue.Plus = Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
                         Else
                             ReturnValue.Plus = 0
@@ -115,7 +114,7 @@ Partial Public Class frmHaupt
 
                         ReturnValue.Minus = 0
 
-                        If CBool(IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.RANGE, 0))) = Value_ Then
+                        If IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.RANGE, 0)) Then
                             ReturnValue.Plus = Cmmd.GetText(ENUM_FIELD_TYPES.RANGE, 0)
                         Else
                             ReturnValue.Plus = 0
@@ -146,7 +145,6 @@ Partial Public Class frmHaupt
     End Function
     Private Function GetDataFrom_ASME_SIZE_COMMAND(ByRef Cmmd As PCDLRN.Command, ByVal SizeType As Integer, Optional ByVal CommandIndex As Integer = -1) As TolValues
 
-        Dim Value_ As Boolean = True
         Dim ReturnValue As New TolValues
 
         Try
@@ -168,7 +166,7 @@ Partial Public Class frmHaupt
             ReturnValue.Nominal = CDbl(Cmmd.GetText(ENUM_FIELD_TYPES.NOMINAL, 0))
 
             '' GET MINUS
-            If CBool(IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0))) = Value_ Then
+            If IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)) Then
                 PCD.App = GetObject("", "PCDLRN.Application")
                 ' This uses the same sign rule as the ISO reader: -1 keeps the field value, and 0
                 ' negates it.
@@ -184,7 +182,7 @@ Partial Public Class frmHaupt
             End If
 
             '' GET PLUS
-            If CBool(IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0))) = Value_ Then
+            If IsNumeric(Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)) Then
                 ReturnValue.Plus = Cmmd.GetText(ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
             Else
                 ReturnValue.Plus = 0
@@ -226,10 +224,10 @@ Partial Public Class frmHaupt
                         If Split(PlacedItem, ":").Length = 1 Then
                             .AnzahlDerAusgegebenenElemente += 1
                         Else
-                            PlacedItem = CStr(False)
+                            PlacedItem = "False"
                         End If
                     Else
-                        PlacedItem = CStr(False)
+                        PlacedItem = "False"
                     End If
                 Loop Until PlacedItem = "False"
 
@@ -300,7 +298,7 @@ Partial Public Class frmHaupt
                                 ' Axes not covered by the per-element axes belong to the feature.
                                 ' With 7 axes, 3 per element and 2 elements, that gives 7 - 3 * 2
                                 ' = 1.
-                                .AnzahlDerAusgegebenenAchsen.Merkmal = CInt(.AnzahlDerAusgegebenenAchsen.Zusammen - (.AnzahlDerAusgegebenenAchsen.Element.HauptAchsen * .AnzahlDerAusgegebenenElemente))
+                                .AnzahlDerAusgegebenenAchsen.Merkmal = .AnzahlDerAusgegebenenAchsen.Zusammen - (.AnzahlDerAusgegebenenAchsen.Element.HauptAchsen * .AnzahlDerAusgegebenenElemente)
                         End Select
                 End Select
 
@@ -338,19 +336,19 @@ Partial Public Class frmHaupt
             Dim ToleranzBis As String
 
             With dgvTabelle
-                If CBool(IsNumeric(Nominal)) = True Then
+                If IsNumeric(Nominal) Then
                     For Values As Integer = 0 To .Rows.Count - 1
                         ToleranzÜberBis = CStr(.Rows(Values).Cells("Ueber").Value)
 
                         ' An empty or non-numeric bound counts as 0. A row without Bis can
                         ' therefore never match.
-                        If Not CBool(IsNumeric(ToleranzÜberBis)) Then
-                            ToleranzÜberBis = CStr(0)
+                        If Not IsNumeric(ToleranzÜberBis) Then
+                            ToleranzÜberBis = "0"
                         End If
 
                         ToleranzBis = CStr(.Rows(Values).Cells("Bis").Value)
-                        If Not CBool(IsNumeric(ToleranzBis)) Then
-                            ToleranzBis = CStr(0)
+                        If Not IsNumeric(ToleranzBis) Then
+                            ToleranzBis = "0"
                         End If
 
                         ' Each row covers the range above Ueber up to and including Bis. A row
@@ -410,7 +408,7 @@ Partial Public Class frmHaupt
                                 With ContextMenuPPStartflaeche_Item
                                     .DisplayStyle = ToolStripItemDisplayStyle.Text
 
-                                    .BackColor = Color.FromArgb(CInt(19), CInt(46), CInt(53)) '       19; 46; 53
+                                    .BackColor = Color.FromArgb(19, 46, 53)
                                     .ForeColor = Color.White
 
                                     .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText
@@ -429,7 +427,7 @@ Partial Public Class frmHaupt
                             With ContextMenuPPStartflaeche_Item
                                 .DisplayStyle = ToolStripItemDisplayStyle.Text
 
-                                .BackColor = Color.FromArgb(CInt(19), CInt(46), CInt(53)) '       19; 46; 53
+                                .BackColor = Color.FromArgb(19, 46, 53)
                                 .Image = My.Resources.Add
                                 .ForeColor = Color.White
 

@@ -91,7 +91,7 @@ Partial Public Class frmHaupt
             AppSetting.APPPath = Application.StartupPath & "\" ' Mein Pfad
             ' Later paths are built by plain concatenation and rely on this trailing backslash.
             If Strings.Right(AppSetting.APPPath, 1) <> "\" Then AppSetting.APPPath &= "\" 'Pfad wird richtig festgelegt
-            Dim PfadZuUserDaten As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData).ToString & "\" ' Standardpfad für alle Benutzer
+            Dim PfadZuUserDaten As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\" ' Standardpfad für alle Benutzer
             ' Ends in a backslash, so names like "LanguageFiles" are appended directly, e.g.
             ' CommonApplicationData\<AssemblyName>\LanguageFiles.
             AppSetting.FolderAlleUserEinstellungen = PfadZuUserDaten & My.Application.Info.AssemblyName & "\" 'Pfad von den Benutzerdaten um ein Unterordner erweitern

@@ -51,7 +51,6 @@ Module iniDatei
     ''' call. Every call from IniSchreiben passes False.
     ''' </summary>
     Public Sub IniWrite(ByRef Section As String, ByRef Key As String, ByRef Value As String, ByVal ANSI As Boolean, Optional ByRef IniFile As String = "")
-        Dim _ANSI = True
         Try
             Dim files = New Engine.Files()
             If IniFile = "" Then
@@ -62,8 +61,7 @@ Module iniDatei
                 Select Case ANSI
                     Case False
                         files.Write_INI_Setting_Into_FormatedFile(AppSetting.FolderAlleUserEinstellungen, IniFile, Section, Key, Value, 65001)
-                    ' _ANSI is always True, so this case matches ANSI = True.
-                    Case _ANSI
+                    Case True
                         '// ----- Schreiben in eine Ini Datei -----
                         '// Aufruf >> WritePrivateProfileString("Section", "key", "value", Pfad)
                         Dim Rueckgabewert As Long = WritePrivateProfileStringA(Section, Key, Value, IniFile)
@@ -145,7 +143,7 @@ Module iniDatei
 
                 .Languege = IniRead("Settings", "Languege", "German")
                 ' The default becomes the string "False", which CBool reads back.
-                .AnwendungNachUebertragenSchließen = CBool(IniRead("Settings", "Anwendung nach übertragen schließen", CBool(False)))
+                .AnwendungNachUebertragenSchließen = CBool(IniRead("Settings", "Anwendung nach übertragen schließen", False))
                 .TabellenPfad = IniRead("Settings", "TabellenPfad", "C:\Users\Public\Documents\Hexagon\PC-DMIS\Toleranz Tabellen\Tabellen\")
                 If Not Directory.Exists(AppSetting.TabellenPfad) Then
                     .TabellenPfad = IniRead("Settings", "TabellenPfad", "C:\Users\Public\Documents\Hexagon\PC-DMIS\Toleranz Tabellen\Tabellen\")
@@ -155,10 +153,10 @@ Module iniDatei
                         .TabellenPfad = .APPPath
                     End If
                 End If
-                .ZuletztGeladeneTabelleBeimStartLaden = CBool(IniRead("Settings", "ZuletztGeladeneTabelleBeimStartLaden", CBool(True)))
+                .ZuletztGeladeneTabelleBeimStartLaden = CBool(IniRead("Settings", "ZuletztGeladeneTabelleBeimStartLaden", True))
                 .LetzteGeladeneTabelle = IniRead("Settings", "LetzteGeladeneTabelle", "")
-                .ImmerImVordergrund = CBool(IniRead("Settings", "ImmerImVordergrund", CBool(True)))
-                .BestehendeToleranzenBeibechalten = CBool(IniRead("Settings", "BestehendeToleranzenBeibechalten", CBool(True)))
+                .ImmerImVordergrund = CBool(IniRead("Settings", "ImmerImVordergrund", True))
+                .BestehendeToleranzenBeibechalten = CBool(IniRead("Settings", "BestehendeToleranzenBeibechalten", True))
 
                 ' CInt and CBool throw on a stored value they cannot convert. The catch then skips
                 ' every setting after that key. The defaults 0, 0, 430 and 546 apply only when a

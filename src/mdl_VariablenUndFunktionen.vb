@@ -113,8 +113,6 @@ Module mdl_VariablenUndFunktionen
 
     Private Function RemovePathFromString(ByVal MessageString As String) As Boolean
 
-        Dim FunctionReturnValue As Boolean = True
-
         Try
 
             Dim Error_Lines_New As New List(Of String)
@@ -145,9 +143,8 @@ Module mdl_VariablenUndFunktionen
 
             For ii As Integer = 0 To Error_Lines_New.Count - 1
                 Select Case IsNothing(Error_Lines_all)
-                    ' FunctionReturnValue is still True here, so the first line gets no leading
-                    ' line break.
-                    Case FunctionReturnValue
+                    ' The first line gets no leading line break.
+                    Case True
                         Error_Lines_all &= Error_Lines_New(ii).ToString
                     Case False
                         Error_Lines_all &= vbNewLine & Error_Lines_New(ii).ToString
@@ -172,12 +169,10 @@ Module mdl_VariablenUndFunktionen
     ''' </summary>
     Public Function RunningPCDMIS() As PCDLRN.Application
 
-        Const Return_Value As Boolean = True
-
         Try
             Select Case ProzesGestartet("PCDLRN")
 
-                Case Return_Value
+                Case True
                     PCD.App = GetObject("", "PCDLRN.Application")
                     PCD.App.WaitUntilReady(10)
                     ' Short pause after the ready wait before the caller starts using the object.
@@ -312,12 +307,10 @@ Module mdl_VariablenUndFunktionen
     ''' </summary>
     Public Function CheckedValue(ByVal Value As String) As Double
 
-        Const Return_Value As Boolean = True
-
         Try
             Select Case IsNumeric(Value)
 
-                Case Return_Value
+                Case True
                     Return CDbl(Value)
 
             End Select
