@@ -35,7 +35,7 @@ Partial Public Class frmHaupt
                         lblTabellenName.Text = Nothing
                         dgvTabelle.Rows.Clear()
 
-                        Dim ret As Boolean = ActivateTabelleFunctionsButtons("LoeschenMenu")
+                        ActivateTabelleFunctionsButtons("LoeschenMenu")
 
                     End If
 
@@ -53,7 +53,7 @@ Partial Public Class frmHaupt
     Private Sub TabelleNeuErstellen()
         Try
 
-            Dim ret As Boolean = ActivateTabelleFunctionsButtons("NeuErstellenMenu")
+            ActivateTabelleFunctionsButtons("NeuErstellenMenu")
 
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
@@ -63,7 +63,7 @@ Partial Public Class frmHaupt
     Private Sub TabelleBearbeiten()
         Try
 
-            Dim ret As Boolean = ActivateTabelleFunctionsButtons("BearbeitenMenu")
+            ActivateTabelleFunctionsButtons("BearbeitenMenu")
 
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
@@ -129,7 +129,7 @@ Partial Public Class frmHaupt
 
             ' This runs even when the dialog is cancelled or the file was not loaded, as long as
             ' nothing threw.
-            Dim ret As Boolean = ActivateTabelleFunctionsButtons("OeffnenMenu")
+            ActivateTabelleFunctionsButtons("OeffnenMenu")
 
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
@@ -186,7 +186,7 @@ Partial Public Class frmHaupt
                         i += 1
                     Loop While ReadLine <> ""
 
-                    Dim IsTabelleSet As Boolean = ShowFileSettings(ls_TVs)
+                    ShowFileSettings(ls_TVs)
 
                     AppSetting.LetzteGeladeneTabelle = TabelleFullName
 
@@ -214,7 +214,7 @@ Partial Public Class frmHaupt
                         End If
                     Next
 
-                    Dim IsTabelleSet As Boolean = ShowFileSettings(ls_TVs)
+                    ShowFileSettings(ls_TVs)
 
                     AppSetting.LetzteGeladeneTabelle = TabelleFullName
 
@@ -294,7 +294,6 @@ Partial Public Class frmHaupt
     Private Function GetFitParameter(ByVal ToleranceCode As String, ByVal Nominal As Double) As FitParameter_
         Try
 
-            Dim IsUber As Boolean = True
             Dim LTol As New FitParameter_
             Dim Ub As String = 0
             Dim Lb As String = 0

@@ -16,8 +16,6 @@ Partial Public Class frmHaupt
     ''' </summary>
     Private Sub ToleranzenErsetzen() ' Toleranzwerte einsetzen
         Try
-            ' DialogErgebnis zwischenspeichern
-            Dim Err As String = vbNullString
             ' Holds the table tolerances for the current nominal and is looked up again before
             ' every write.
             Dim ToleranzTabellenWert As New TolValues
@@ -84,21 +82,20 @@ Partial Public Class frmHaupt
                                 ' command with only one nonzero side counts as toleranced and is
                                 ' kept.
                                 If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                    ToleranzTabellenWert = Nothing
                                     ' The lookup key is the nominal read from the command, so the
                                     ' table row follows the command's current nominal value.
                                     ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                     ' Toleranzwerte aktualisieren
-                                    Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
+                                    PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
                                     ' The plus value has already been written at this point. Only
                                     ' -1 and 0 are handled, so any other setting value leaves the
                                     ' minus field as it was and the command ends up with a new
                                     ' plus and an old minus.
                                     Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                         Case -1 ' Minusummerung ausgewählt
-                                            Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                            PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                         Case 0 ' Minussumme als positive Zahl
-                                            Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                            PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                     End Select
                                 End If
                         End Select ' Ende Select Case
@@ -128,15 +125,14 @@ Partial Public Class frmHaupt
                                         AktuellerDimensionsWert.Minus = ISOSizeCmdTemp.Minus
                                         AktuellerDimensionsWert.AxisLetter = ISOSizeCmdTemp.AxisLetter
                                         If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                            ToleranzTabellenWert = Nothing
                                             ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                             ' Toleranzwerte aktualisieren
-                                            Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
+                                            PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
                                             Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                 Case -1 ' Minusummerung ausgewählt
-                                                    Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
+                                                    PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
                                                 Case 0 ' Minussumme als positive Zahl
-                                                    Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
+                                                    PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
                                             End Select
                                         End If
                                     Case MODE_ANGULAR ' Winkelbemaßung
@@ -146,15 +142,14 @@ Partial Public Class frmHaupt
                                         AktuellerDimensionsWert.Minus = ISOSizeCmdTemp.Minus
                                         AktuellerDimensionsWert.AxisLetter = ISOSizeCmdTemp.AxisLetter
                                         If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                            ToleranzTabellenWert = Nothing
                                             ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                             ' Toleranzwerte aktualisieren
-                                            Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
+                                            PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
                                             Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                 Case -1 ' Minusummerung ausgewählt
-                                                    Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
+                                                    PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
                                                 Case 0 ' Minussumme als positive Zahl
-                                                    Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
+                                                    PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
                                             End Select
                                         End If
 
@@ -168,15 +163,14 @@ Partial Public Class frmHaupt
                                 AktuellerDimensionsWert.Minus = ASMESizeCmdTemp.Minus
                                 AktuellerDimensionsWert.AxisLetter = ASMESizeCmdTemp.AxisLetter
                                 If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                    ToleranzTabellenWert = Nothing
                                     ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                     ' Toleranzwerte aktualisieren
-                                    Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
+                                    PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.UPPER_TOLERANCE, 0)
                                     Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                         Case -1 ' Minusummerung ausgewählt
-                                            Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
+                                            PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
                                         Case 0 ' Minussumme als positive Zahl
-                                            Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
+                                            PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.LOWER_TOLERANCE, 0)
                                     End Select
                                 End If
                             Case Else
@@ -189,7 +183,6 @@ Partial Public Class frmHaupt
                                     AktuellerDimensionsWert.Plus = PCD.DimCmd.Plus
                                     AktuellerDimensionsWert.AxisLetter = PCD.DimCmd.AxisLetter
                                     If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                        ToleranzTabellenWert = Nothing
                                         ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                         ' Tolerances are read for every location axis, but only
                                         ' the letters listed here are written. A location axis
@@ -198,12 +191,12 @@ Partial Public Class frmHaupt
                                         Select Case AktuellerDimensionsWert.AxisLetter
                                             Case "X", "Y", "Z", "PR", "D", "R", "L", "H", "T" ' Abstandsbemaßung 
                                                 ' Toleranzwerte aktualisieren
-                                                Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
+                                                PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
                                                 Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                     Case -1 ' Minusummerung ausgewählt
-                                                        Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                                        PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                                     Case 0 ' Minussumme als positive Zahl
-                                                        Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                                        PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                                 End Select
                                         End Select
                                     End If
@@ -215,7 +208,6 @@ Partial Public Class frmHaupt
                                     AktuellerDimensionsWert.Plus = PCD.DimCmd.Plus
                                     AktuellerDimensionsWert.AxisLetter = PCD.DimCmd.AxisLetter
                                     If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                        ToleranzTabellenWert = Nothing
                                         ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                         ' Within a true-position dimension, only the "DF" axis
                                         ' receives table tolerances. All other true-position axes
@@ -223,12 +215,12 @@ Partial Public Class frmHaupt
                                         Select Case AktuellerDimensionsWert.AxisLetter
                                             Case "DF" ' Datumsabstandsbemaßung
                                                 ' Toleranzwerte aktualisieren
-                                                Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
+                                                PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
                                                 Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                     Case -1 ' Minusummerung ausgewählt
-                                                        Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                                        PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                                     Case 0 ' Minussumme als positive Zahl
-                                                        Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                                        PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                                 End Select
                                         End Select
                                     End If
@@ -244,15 +236,14 @@ Partial Public Class frmHaupt
                                         AktuellerDimensionsWert.Plus = PCD.DimCmd.Plus
                                         AktuellerDimensionsWert.AxisLetter = PCD.DimCmd.AxisLetter
                                         If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                            ToleranzTabellenWert = Nothing
                                             ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                             ' Toleranzwerte aktualisieren
-                                            Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
+                                            PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, 0)
                                             Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                 Case -1 ' Minusummerung ausgewählt
-                                                    Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                                    PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                                 Case 0 ' Minussumme als positive Zahl
-                                                    Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
+                                                    PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, 0)
                                             End Select
                                         End If
                                     End If
@@ -285,7 +276,6 @@ Partial Public Class frmHaupt
                                             AktuellerDimensionsWert.AxisLetter = "M"
                                     End Select
                                     If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                        ToleranzTabellenWert = Nothing
                                         ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                         ' Only diameter and radius sizes receive table tolerances.
                                         ' Size symbol 3 and every other value get a letter but are
@@ -293,12 +283,12 @@ Partial Public Class frmHaupt
                                         Select Case AktuellerDimensionsWert.AxisLetter
                                             Case "D", "R" ' Rund
                                                 ' Toleranzwerte aktualisieren
-                                                Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, f)
+                                                PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.F_PLUS_TOL, f)
                                                 Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                     Case -1 ' Minusummerung ausgewählt
-                                                        Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, f)
+                                                        PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, f)
                                                     Case 0 ' Minussumme als positive Zahl
-                                                        Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, f)
+                                                        PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.F_MINUS_TOL, f)
                                                 End Select
                                         End Select
                                     End If
@@ -317,17 +307,16 @@ Partial Public Class frmHaupt
                                     ' Sind die abzufragenden Toleranzen im Befehl vorhanden
                                     If PCD.Cmd.HasField(ENUM_FIELD_TYPES.AXIS_PLUS_TOL, g) Or PCD.Cmd.HasField(ENUM_FIELD_TYPES.AXIS_MINUS_TOL, g) Then
                                         If (AktuellerDimensionsWert.Plus = 0 And AktuellerDimensionsWert.Minus = 0) Or AppSetting.BestehendeToleranzenBeibechalten = False Then
-                                            ToleranzTabellenWert = Nothing
                                             ToleranzTabellenWert = GetToleranzValues(AktuellerDimensionsWert.Nominal)
                                             ' Welcher Datenbereich wurde abgefragt
                                             Select Case AktuellerDimensionsWert.AxisLetter
                                                 Case "DF" ' Datum abc wobei abc Datumsbuchstaben / Zahlen sind
-                                                    Err = PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.AXIS_PLUS_TOL, g)
+                                                    PCD.Cmd.PutText(ToleranzTabellenWert.Plus, ENUM_FIELD_TYPES.AXIS_PLUS_TOL, g)
                                                     Select Case PCD.App.ActivePartProgram.PartProgramSettings.MinusTolerancesShowNegative
                                                         Case -1 ' Minusummerung ausgewählt
-                                                            Err = PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.AXIS_MINUS_TOL, g)
+                                                            PCD.Cmd.PutText(ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.AXIS_MINUS_TOL, g)
                                                         Case 0 ' Minussumme als positive Zahl
-                                                            Err = PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.AXIS_MINUS_TOL, g)
+                                                            PCD.Cmd.PutText(-ToleranzTabellenWert.Minus, ENUM_FIELD_TYPES.AXIS_MINUS_TOL, g)
                                                     End Select
                                             End Select
                                         End If

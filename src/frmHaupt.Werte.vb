@@ -18,7 +18,6 @@ Partial Public Class frmHaupt
         Dim ReturnValue As New TolValues
 
         Try
-            ReturnValue = New TolValues
 
             Select Case SizeType
 
@@ -124,9 +123,7 @@ Partial Public Class frmHaupt
 
                 ' A tolerance code takes precedence over the typed tolerances. Plus and minus come
                 ' from the fit lookup for this nominal.
-                Dim FitParameter As New FitParameter_
-
-                FitParameter = GetFitParameter(ValueAsString, ReturnValue.Nominal)
+                Dim FitParameter As FitParameter_ = GetFitParameter(ValueAsString, ReturnValue.Nominal)
 
                 ReturnValue.Plus = FitParameter.UTol
                 ReturnValue.Minus = FitParameter.LTol
@@ -148,7 +145,6 @@ Partial Public Class frmHaupt
         Dim ReturnValue As New TolValues
 
         Try
-            ReturnValue = New TolValues
 
             Select Case SizeType
 
@@ -375,7 +371,6 @@ Partial Public Class frmHaupt
 
 
             If e.Button = MouseButtons.Right Then
-                Dim DatagridView As New Engine.DGV
                 Dim ContextMenuPPStartflaeche_Item As ToolStripMenuItem
                 Dim ContextMenuPPStartflaeche As New ContextMenuStrip
                 Dim HitTest As DataGridView.HitTestInfo = Nothing

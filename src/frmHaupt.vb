@@ -109,7 +109,7 @@ Partial Public Class frmHaupt
                 .Columns("Minus").AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
             End With
 
-            Dim Formatiert As Boolean = SetDataGridViewColorsFormats(dgvTabelle, Color.White, BackColor, True)
+            SetDataGridViewColorsFormats(dgvTabelle, Color.White, BackColor, True)
             ' The checks run in order: create the settings folder, then registry write rights,
             ' then read rights on the folder and on its LanguageFiles subfolder. Any failure ends
             ' the program without a message.
@@ -176,7 +176,7 @@ Partial Public Class frmHaupt
         Try
             ' Stopped first so the start settings are applied exactly once.
             TimerSetStartSettings.Stop()
-            Dim breite As Boolean = SetColumnsWidht()
+            SetColumnsWidht()
             With AppSetting.Window
                 Me.Left = .Left
                 Me.Top = .Top

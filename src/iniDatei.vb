@@ -3,7 +3,6 @@ Imports System.IO
 Imports Engine
 
 Module iniDatei
-    Private IniRichtigerPfad As String
     ''' <summary>
     ''' Declare passes these strings as ANSI, matching the A-suffixed entry points.
     ''' </summary>
@@ -130,8 +129,7 @@ Module iniDatei
     Public Function IniPath() As String
         Try
             ' Plain concatenation, so FolderAlleUserEinstellungen must end with a path separator.
-            IniRichtigerPfad = AppSetting.FolderAlleUserEinstellungen & My.Application.Info.AssemblyName & ".ini"
-            Return IniRichtigerPfad
+            Return AppSetting.FolderAlleUserEinstellungen & My.Application.Info.AssemblyName & ".ini"
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
         End Try

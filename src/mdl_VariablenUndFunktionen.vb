@@ -92,7 +92,7 @@ Module mdl_VariablenUndFunktionen
 
             ' Shows the user a path-stripped copy of the text before the full, unchanged text is
             ' appended to the file.
-            Dim RemovePath As Boolean = RemovePathFromString(Fehler)
+            RemovePathFromString(Fehler)
             '
             Dim BelegeDateinummer As Integer
             'Datei "Debug" erstellen (Hier bekommt die Variable die freie Dateinummer zugewiesen)
