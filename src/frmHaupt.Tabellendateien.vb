@@ -294,28 +294,28 @@ Partial Public Class frmHaupt
     Private Function GetFitParameter(ByVal ToleranceCode As String, ByVal Nominal As Double) As FitParameter_
         Try
 
-            Dim LTol As New FitParameter_
+            Dim Passung As New FitParameter_
             Dim Ub As String = 0
             Dim Lb As String = 0
 
-            Dim strIndex As String
+            Dim Programmordner As String
 
             ' All non-digit characters form the code, and the rest must be the grade number. For
             ' example, "H7" gives TK "H" and Index 7.
             For i As Integer = 1 To ToleranceCode.Length
-                If Not IsNumeric(Mid(ToleranceCode, i, 1)) Then LTol.TK += Mid(ToleranceCode, i, 1)
+                If Not IsNumeric(Mid(ToleranceCode, i, 1)) Then Passung.TK += Mid(ToleranceCode, i, 1)
             Next
-            LTol.Index = CInt(Microsoft.VisualBasic.Right(ToleranceCode, ToleranceCode.Length - LTol.TK.Length))
+            Passung.Index = CInt(Microsoft.VisualBasic.Right(ToleranceCode, ToleranceCode.Length - Passung.TK.Length))
 
-            strIndex = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\"
-            If Microsoft.VisualBasic.Right(strIndex, 1) <> "\" Then strIndex &= "\"
+            Programmordner = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location) & "\"
+            If Microsoft.VisualBasic.Right(Programmordner, 1) <> "\" Then Programmordner &= "\"
 
             ' The tolerance file sits beside the executable and is named after the code in lower
             ' case, for example "h.tol".
-            If IO.File.Exists(strIndex & LTol.TK.ToLower & ".tol") Then
+            If IO.File.Exists(Programmordner & Passung.TK.ToLower & ".tol") Then
 
                 Dim FileNum As Integer = FreeFile()
-                FileOpen(FileNum, strIndex & LTol.TK.ToLower & ".tol", OpenMode.Input)
+                FileOpen(FileNum, Programmordner & Passung.TK.ToLower & ".tol", OpenMode.Input)
 
                 ' The first two lines are skipped as headers.
                 Dim ReadLine As String = LineInput(FileNum)
@@ -336,22 +336,22 @@ Partial Public Class frmHaupt
                                         ' Grade n uses columns 2n and 2n+1, so Index 7 uses
                                         ' columns 14 and 15. A missing or non-numeric column gives
                                         ' 0, and values are divided by 1000, so 25 becomes 0.025.
-                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index + 1))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * Passung.Index + 1))
                                             Case False
                                                 Ub = 0
                                             Case True
-                                                Ub = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index + 1)) / 1000
+                                                Ub = CDbl(Split(ReadLine, vbTab)(2 * Passung.Index + 1)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Ub = 0
                                     End Try
 
                                     Try
-                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * Passung.Index))
                                             Case False
                                                 Lb = 0
                                             Case True
-                                                Lb = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index)) / 1000
+                                                Lb = CDbl(Split(ReadLine, vbTab)(2 * Passung.Index)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Lb = 0
@@ -364,16 +364,16 @@ Partial Public Class frmHaupt
                                     ' A lower-case code uses the two values as read. Otherwise
                                     ' both are negated and swapped, so 25 and 0 become 0 and
                                     ' -0.025.
-                                    Select Case LTol.TK.ToLower = LTol.TK
+                                    Select Case Passung.TK.ToLower = Passung.TK
                                         Case True
-                                            LTol.LTol = Ub
-                                            LTol.UTol = Lb
+                                            Passung.LTol = Ub
+                                            Passung.UTol = Lb
                                         Case False
-                                            LTol.LTol = -Lb
-                                            LTol.UTol = -Ub
+                                            Passung.LTol = -Lb
+                                            Passung.UTol = -Ub
                                     End Select
 
-                                    Return LTol
+                                    Return Passung
                                 End If
                             End If
                         Case True
@@ -381,22 +381,22 @@ Partial Public Class frmHaupt
                                 If Nominal <= CDbl(Split(ReadLine, vbTab)(1)) Then
 
                                     Try
-                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index + 1))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * Passung.Index + 1))
                                             Case False
                                                 Ub = 0
                                             Case True
-                                                Ub = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index + 1)) / 1000
+                                                Ub = CDbl(Split(ReadLine, vbTab)(2 * Passung.Index + 1)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Ub = 0
                                     End Try
 
                                     Try
-                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * LTol.Index))
+                                        Select Case IsNumeric(Split(ReadLine, vbTab)(2 * Passung.Index))
                                             Case False
                                                 Lb = 0
                                             Case True
-                                                Lb = CDbl(Split(ReadLine, vbTab)(2 * LTol.Index)) / 1000
+                                                Lb = CDbl(Split(ReadLine, vbTab)(2 * Passung.Index)) / 1000
                                         End Select
                                     Catch ex As Exception
                                         Lb = 0
@@ -404,31 +404,31 @@ Partial Public Class frmHaupt
 
                                     FileClose(FileNum)
 
-                                    Select Case LTol.TK.ToLower = LTol.TK
+                                    Select Case Passung.TK.ToLower = Passung.TK
                                         Case True
-                                            LTol.LTol = Ub
-                                            LTol.UTol = Lb
+                                            Passung.LTol = Ub
+                                            Passung.UTol = Lb
                                         Case False
-                                            LTol.LTol = -Lb
-                                            LTol.UTol = -Ub
+                                            Passung.LTol = -Lb
+                                            Passung.UTol = -Ub
                                     End Select
 
-                                    Return LTol
+                                    Return Passung
                                 End If
                             End If
                     End Select
                 Loop
                 ' No row matched the size, so both limits are 0.
-                LTol.LTol = 0
-                LTol.UTol = 0
+                Passung.LTol = 0
+                Passung.UTol = 0
 
                 FileClose(FileNum)
             Else
-                LTol.LTol = 0
-                LTol.UTol = 0
+                Passung.LTol = 0
+                Passung.UTol = 0
             End If
 
-            Return LTol
+            Return Passung
         Catch ex As Exception
             DebugdateiSchreibenUndSchliessen(ex.StackTrace)
         End Try

@@ -328,21 +328,21 @@ Partial Public Class frmHaupt
             ' here and falls through to the Catch, which returns 0/0.
             Nominal = CStr(Math.Abs(CDbl(Nominal)))
 
-            Dim ToleranzÜberBis As String
+            Dim ToleranzUeber As String
             Dim ToleranzBis As String
 
             With dgvTabelle
                 If IsNumeric(Nominal) Then
-                    For Values As Integer = 0 To .Rows.Count - 1
-                        ToleranzÜberBis = CStr(.Rows(Values).Cells("Ueber").Value)
+                    For Zeile As Integer = 0 To .Rows.Count - 1
+                        ToleranzUeber = CStr(.Rows(Zeile).Cells("Ueber").Value)
 
                         ' An empty or non-numeric bound counts as 0. A row without Bis can
                         ' therefore never match.
-                        If Not IsNumeric(ToleranzÜberBis) Then
-                            ToleranzÜberBis = "0"
+                        If Not IsNumeric(ToleranzUeber) Then
+                            ToleranzUeber = "0"
                         End If
 
-                        ToleranzBis = CStr(.Rows(Values).Cells("Bis").Value)
+                        ToleranzBis = CStr(.Rows(Zeile).Cells("Bis").Value)
                         If Not IsNumeric(ToleranzBis) Then
                             ToleranzBis = "0"
                         End If
@@ -350,9 +350,9 @@ Partial Public Class frmHaupt
                         ' Each row covers the range above Ueber up to and including Bis. A row
                         ' with 6 and 10 matches 6.5 and 10 but not 6. The first matching row wins,
                         ' and if no row matches, the result is 0/0.
-                        If CDbl(Nominal) > CDbl(ToleranzÜberBis) And CDbl(Nominal) <= CDbl(ToleranzBis) Then
-                            ReturnValue.Plus = CDbl(.Rows(Values).Cells("Plus").Value)
-                            ReturnValue.Minus = CDbl(.Rows(Values).Cells("Minus").Value)
+                        If CDbl(Nominal) > CDbl(ToleranzUeber) And CDbl(Nominal) <= CDbl(ToleranzBis) Then
+                            ReturnValue.Plus = CDbl(.Rows(Zeile).Cells("Plus").Value)
+                            ReturnValue.Minus = CDbl(.Rows(Zeile).Cells("Minus").Value)
                             Return ReturnValue
                         End If
                     Next
@@ -371,11 +371,11 @@ Partial Public Class frmHaupt
 
 
             If e.Button = MouseButtons.Right Then
-                Dim ContextMenuPPStartflaeche_Item As ToolStripMenuItem
-                Dim ContextMenuPPStartflaeche As New ContextMenuStrip
+                Dim ContextMenuTabelle_Item As ToolStripMenuItem
+                Dim ContextMenuTabelle As New ContextMenuStrip
                 Dim HitTest As DataGridView.HitTestInfo = Nothing
 
-                ContextMenuPPStartflaeche.Items.Clear()
+                ContextMenuTabelle.Items.Clear()
 
                 With dgvTabelle
 
@@ -399,8 +399,8 @@ Partial Public Class frmHaupt
                             'Memo: not last row
                             If CellParameter.Row <> .Rows.Count - 1 Then
 
-                                ContextMenuPPStartflaeche_Item = New ToolStripMenuItem(LanguageStrings_Menu(11)) ' "Delete Row")
-                                With ContextMenuPPStartflaeche_Item
+                                ContextMenuTabelle_Item = New ToolStripMenuItem(LanguageStrings_Menu(11)) ' "Delete Row")
+                                With ContextMenuTabelle_Item
                                     .DisplayStyle = ToolStripItemDisplayStyle.Text
 
                                     .BackColor = Color.FromArgb(19, 46, 53)
@@ -410,16 +410,16 @@ Partial Public Class frmHaupt
                                     .Image = My.Resources.Delete
 
                                 End With
-                                AddHandler ContextMenuPPStartflaeche_Item.Click, AddressOf ContextMenuPPStartflaeche_Click
+                                AddHandler ContextMenuTabelle_Item.Click, AddressOf ContextMenuTabelle_Click
 
-                                ContextMenuPPStartflaeche.Items.Add(ContextMenuPPStartflaeche_Item)
+                                ContextMenuTabelle.Items.Add(ContextMenuTabelle_Item)
 
-                                ContextMenuPPStartflaeche.Items(ContextMenuPPStartflaeche.Items.Count - 1).ForeColor = Color.DarkRed
+                                ContextMenuTabelle.Items(ContextMenuTabelle.Items.Count - 1).ForeColor = Color.DarkRed
                             End If
 
                             '' Definieren
-                            ContextMenuPPStartflaeche_Item = New ToolStripMenuItem(LanguageStrings_Menu(12)) ' & "Add Row at the end "
-                            With ContextMenuPPStartflaeche_Item
+                            ContextMenuTabelle_Item = New ToolStripMenuItem(LanguageStrings_Menu(12)) ' & "Add Row at the end "
+                            With ContextMenuTabelle_Item
                                 .DisplayStyle = ToolStripItemDisplayStyle.Text
 
                                 .BackColor = Color.FromArgb(19, 46, 53)
@@ -430,14 +430,14 @@ Partial Public Class frmHaupt
 
                             End With
                             '' NUN HINZUFÜGEN DER PUNKTE das ist mit ADD Handle möglich
-                            AddHandler ContextMenuPPStartflaeche_Item.Click, AddressOf ContextMenuPPStartflaeche_Click
+                            AddHandler ContextMenuTabelle_Item.Click, AddressOf ContextMenuTabelle_Click
 
                             '' Definieren
-                            ContextMenuPPStartflaeche.Items.Add(ContextMenuPPStartflaeche_Item)
+                            ContextMenuTabelle.Items.Add(ContextMenuTabelle_Item)
 
-                            ContextMenuPPStartflaeche.Items(ContextMenuPPStartflaeche.Items.Count - 1).ForeColor = Color.DarkGreen
+                            ContextMenuTabelle.Items(ContextMenuTabelle.Items.Count - 1).ForeColor = Color.DarkGreen
                             '' Anzeigen im Fenster vom DGVBeschriftung
-                            ContextMenuPPStartflaeche.Show(dgvTabelle, e.Location)
+                            ContextMenuTabelle.Show(dgvTabelle, e.Location)
 
                         End If
                     End If
@@ -448,7 +448,7 @@ Partial Public Class frmHaupt
         End Try
     End Sub
 
-    Private Sub ContextMenuPPStartflaeche_Click(sender As Object, e As EventArgs)
+    Private Sub ContextMenuTabelle_Click(sender As Object, e As EventArgs)
 
         Try
 
@@ -463,18 +463,18 @@ Partial Public Class frmHaupt
 
 
                         Dim Toleranzen As New List(Of TolValues)
-                        Dim ToleranzIndex As New TolValues
+                        Dim Toleranz As New TolValues
 
                         ' The last grid row is left out here, just as MouseDown offers no delete
                         ' on the last row.
-                        For Values As Integer = 0 To .Rows.Count - 2
-                            ToleranzIndex = New TolValues
+                        For Zeile As Integer = 0 To .Rows.Count - 2
+                            Toleranz = New TolValues
 
-                            ToleranzIndex.Ueber = CDbl(.Rows(Values).Cells("Ueber").Value)
-                            ToleranzIndex.Bis = CDbl(.Rows(Values).Cells("Bis").Value)
-                            ToleranzIndex.Plus = CDbl(.Rows(Values).Cells("Plus").Value)
-                            ToleranzIndex.Minus = CDbl(.Rows(Values).Cells("Minus").Value)
-                            Toleranzen.Add(ToleranzIndex)
+                            Toleranz.Ueber = CDbl(.Rows(Zeile).Cells("Ueber").Value)
+                            Toleranz.Bis = CDbl(.Rows(Zeile).Cells("Bis").Value)
+                            Toleranz.Plus = CDbl(.Rows(Zeile).Cells("Plus").Value)
+                            Toleranz.Minus = CDbl(.Rows(Zeile).Cells("Minus").Value)
+                            Toleranzen.Add(Toleranz)
 
                         Next
 
@@ -482,18 +482,18 @@ Partial Public Class frmHaupt
                         ' this gives room for the extra empty row.
                         .Rows.Clear()
 
-                        For Values As Integer = 0 To Toleranzen.Count - 1
+                        For Zeile As Integer = 0 To Toleranzen.Count - 1
                             .Rows.Add()
                             ' At the clicked row index, one extra empty row is added before the
                             ' saved row is written.
-                            If Values = CellParameter.Row Then
+                            If Zeile = CellParameter.Row Then
                                 .Rows.Add()
                             End If
                             ' The saved values go into the row at Count - 2.
-                            .Rows(.Rows.Count - 2).Cells("Ueber").Value = CStr(Toleranzen(Values).Ueber)
-                            .Rows(.Rows.Count - 2).Cells("Bis").Value = CStr(Toleranzen(Values).Bis)
-                            .Rows(.Rows.Count - 2).Cells("Plus").Value = CStr(Toleranzen(Values).Plus)
-                            .Rows(.Rows.Count - 2).Cells("Minus").Value = CStr(Toleranzen(Values).Minus)
+                            .Rows(.Rows.Count - 2).Cells("Ueber").Value = CStr(Toleranzen(Zeile).Ueber)
+                            .Rows(.Rows.Count - 2).Cells("Bis").Value = CStr(Toleranzen(Zeile).Bis)
+                            .Rows(.Rows.Count - 2).Cells("Plus").Value = CStr(Toleranzen(Zeile).Plus)
+                            .Rows(.Rows.Count - 2).Cells("Minus").Value = CStr(Toleranzen(Zeile).Minus)
                          Next
 
                 End Select

@@ -75,10 +75,10 @@ Partial Public Class frmHaupt
         Try
             ' The list includes this process, so more than one entry means another instance with
             ' the same assembly name is already running.
-            Dim Progress = Process.GetProcessesByName(My.Application.Info.AssemblyName)
+            Dim Prozesse = Process.GetProcessesByName(My.Application.Info.AssemblyName)
             ' End stops the process at once without raising FormClosing, so IniSchreiben does not
             ' run and no settings are saved; the same holds for every End in this method.
-            If Progress.Length > 1 Then End
+            If Prozesse.Length > 1 Then End
             'wird ausgeführt wenn das programm als x86 installiert wurde
             If Split(My.Application.Info.LoadedAssemblies(0).CodeBase, "Framework64").Length <> 1 Then
                 ' Split yields more than one part only when the first loaded assembly's CodeBase

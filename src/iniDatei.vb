@@ -30,15 +30,15 @@ Module iniDatei
                         Return files.Read_INI_Setting_UTF8File(AppSetting.FolderAlleUserEinstellungen, IniFile, Section, Key, Default_Renamed)
                     Case False
                         Dim Inhalt As New StringBuilder(256)
-                        Dim Temp2 As Integer
+                        Dim AnzahlZeichen As Integer
 
                         '// Aufruf >> GetPrivateProfileString("Section", "key", "default", Inhalt, Inhalt.Capacity, Dateipfad)
-                        Temp2 = GetPrivateProfileStringA(Section, Key, Default_Renamed, Inhalt, Inhalt.Capacity, IniFile)
+                        AnzahlZeichen = GetPrivateProfileStringA(Section, Key, Default_Renamed, Inhalt, Inhalt.Capacity, IniFile)
 
                         ' The API returns the number of characters copied, without the terminating
                         ' null. Cutting to that count drops the rest of the buffer. Values longer
                         ' than 255 characters come back truncated.
-                        IniRead = Microsoft.VisualBasic.Left(Inhalt.ToString(), Temp2)
+                        IniRead = Microsoft.VisualBasic.Left(Inhalt.ToString(), AnzahlZeichen)
                 End Select
             End If
         Catch ex As Exception

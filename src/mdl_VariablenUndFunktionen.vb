@@ -189,7 +189,7 @@ Module mdl_VariablenUndFunktionen
 
     End Function
 
-    Public Function ProzesGestartet(ByVal ProzesID As String) As Boolean
+    Public Function ProzesGestartet(ByVal ProzessName As String) As Boolean
 
         Dim dProzess_Array() As Process
 
@@ -197,7 +197,7 @@ Module mdl_VariablenUndFunktionen
 
             ' Takes the process name without the ".exe" extension. Any number of matching
             ' processes counts as running.
-            dProzess_Array = Process.GetProcessesByName(ProzesID)
+            dProzess_Array = Process.GetProcessesByName(ProzessName)
 
             If dProzess_Array.Length > 0 Then
                 Return True

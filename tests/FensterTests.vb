@@ -69,12 +69,12 @@ Public Class FensterTests
         Aufruf(Haupt, "TabelleBearbeiten")
 
         FeldSetzen(Haupt, "CellParameter", New frmHaupt.CellParameter_ With {.Row = 1, .Col = 0})
-        Aufruf(Haupt, "ContextMenuPPStartflaeche_Click", New ToolStripMenuItem(LanguageStrings_Menu(12)), EventArgs.Empty)
+        Aufruf(Haupt, "ContextMenuTabelle_Click", New ToolStripMenuItem(LanguageStrings_Menu(12)), EventArgs.Empty)
         Assert.Equal({"0", Nothing, "10", "30"}, Spalte("Ueber"))
         Assert.Equal({"10", Nothing, "30", "60"}, Spalte("Bis"))
 
         FeldSetzen(Haupt, "CellParameter", New frmHaupt.CellParameter_ With {.Row = 2, .Col = 0})
-        Aufruf(Haupt, "ContextMenuPPStartflaeche_Click", New ToolStripMenuItem(LanguageStrings_Menu(11)), EventArgs.Empty)
+        Aufruf(Haupt, "ContextMenuTabelle_Click", New ToolStripMenuItem(LanguageStrings_Menu(11)), EventArgs.Empty)
         Assert.Equal({"10", Nothing, "60"}, Spalte("Bis"))
     End Sub
 
