@@ -1,8 +1,6 @@
 Partial Public Class frmHaupt
     Inherits System.Windows.Forms.Form
 
-    'Wird vom Windows Form-Designer benötigt.
-
 #Region "Menü-Aktionen und Buttons"
     ''' <summary>
     ''' Sets the menu items and grid edit mode for the mode given by a menu item's name. An unknown

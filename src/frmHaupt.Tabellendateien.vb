@@ -158,7 +158,6 @@ Partial Public Class frmHaupt
                     FileClose(FileNum)
 
                     Dim i As Integer = 0
-                    ReadLine = Nothing
 
                     ' The old format stores four blocks of equal length, so one block is a quarter
                     ' of the lines (40 lines give 10). The Double result is rounded into the
